@@ -31,7 +31,7 @@ Friend Class FenPrincipal
 		If NomRech.Text = "" Or LstJours.Text = "" Or LstMois.Text = "" Then Exit Sub
 
 		Select Case ExisteNom(NomRech.Text)
-			Case Is > 0
+			Case Is >= 0
 				MsgBox(TxtMsg("Existe"))
 				NomRech.Focus()
 			Case Else
@@ -73,8 +73,7 @@ Friend Class FenPrincipal
 		Dim ARetourner As String
 		ARetourner = Mid(Ligne, 4, 2) & Mid(Ligne, 1, 2)
 
-		' This relies on Today converting to a dd/MM/yyyy string.
-		If ARetourner < Mid(Today, 4, 2) & Mid(Today, 1, 2) Then
+		If ARetourner < Format(Today, "MMdd") Then
 			ARetourner = Trim(Str(Year(Today) + 1)) & ARetourner
 		Else
 			ARetourner = Trim(Str(Year(Today))) & ARetourner
@@ -85,13 +84,14 @@ Friend Class FenPrincipal
 	End Function
 
 	''' <summary>
-	''' Returns the index of the last row whose name matches, ignoring case. It returns 0 when no
+	''' Returns the index of the last row whose name matches, ignoring case. It returns -1 when no
 	''' row matches.
 	''' </summary>
 	Function ExisteNom(ByRef Nom As String) As Integer
 
 		Dim I As Integer
 
+		ExisteNom = -1
 		For I = 0 To LstAnni.Items.Count - 1
 			If UCase(LstAnni.Items(I).SubItems(4).Text) = UCase(Nom) Then
 				ExisteNom = I
@@ -110,7 +110,7 @@ Friend Class FenPrincipal
 
 		Position = ExisteNom(NomRech.Text)
 		' The focused row may keep its own name.
-		If Position <> LstAnni.FocusedItem.Index And Position > 0 Then
+		If Position <> LstAnni.FocusedItem.Index And Position >= 0 Then
 			MsgBox(TxtMsg("Existe"))
 			NomRech.Focus()
 		Else
