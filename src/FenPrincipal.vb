@@ -144,7 +144,17 @@ Friend Class FenPrincipal
 
 	Private Sub BtnVersion_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtnVersion.Click
 
+		Dim TxtDat As String = ""
+		Dim I As Integer
+
 		FenVersion.ShowDialog()
+
+		' The list is written first, as at quit, so that Initialisations() reloads it with its changes.
+		For I = 0 To LstAnni.Items.Count - 1
+			TxtDat = TxtDat & LstAnni.Items(I).SubItems(0).Text & ";" & LstAnni.Items(I).SubItems(3).Text & ";" & LstAnni.Items(I).SubItems(4).Text & vbCrLf
+		Next
+		My.Computer.FileSystem.WriteAllText(LitInit("DossDat") & My.Application.Info.AssemblyName & ".dat", TxtDat, False)
+
 		Call Initialisations()
 	End Sub
 
@@ -202,7 +212,7 @@ Friend Class FenPrincipal
 
 
 		Try
-			Lignes = Split(My.Computer.FileSystem.ReadAllText(LitInit("DossDat") & My.Application.Info.AssemblyName & ".dat", System.Text.Encoding.UTF7), vbCrLf)
+			Lignes = Split(My.Computer.FileSystem.ReadAllText(LitInit("DossDat") & My.Application.Info.AssemblyName & ".dat", System.Text.Encoding.UTF8), vbCrLf)
 		Catch
 			MsgBox(TxtMsg("ErrDat"))
 			End
@@ -214,7 +224,8 @@ Friend Class FenPrincipal
 		' Every saved line ends with CrLf, so the last split piece is empty and is skipped.
 		For I = 0 To Lignes.Length - 2
 
-			Tab = Split(Lignes(I), Sep)
+			' A name may hold the separator, so the third piece keeps the rest of the line.
+			Tab = Split(Lignes(I), Sep, 3)
 
 			LstEle = LstAnni.Items.Add("")
 			With LstEle

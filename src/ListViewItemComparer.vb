@@ -17,9 +17,9 @@ Class ListViewItemComparer
         Try
             Return Me.Ordre * String.Compare(DirectCast(x, ListViewItem).SubItems(Me.Col).Text, DirectCast(y, ListViewItem).SubItems(Me.Col).Text)
         Catch
-            ' A missing column or non-item argument lands here and returns Ordre, so the sort goes
-            ' on.
-            Return Me.Ordre
+            ' A row without the column, such as one just added and not yet filled, sorts before the
+            ' rows that have it.
+            Return Me.Ordre * (DirectCast(x, ListViewItem).SubItems.Count - DirectCast(y, ListViewItem).SubItems.Count)
         End Try
     End Function
 End Class

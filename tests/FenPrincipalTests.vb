@@ -21,7 +21,7 @@ Public Class FenPrincipalTests
 	Private Sub Ouvre(ByVal Dat As String, Optional ByVal Demarrage As String = "")
 		Dim Dossier As String = AppDomain.CurrentDomain.BaseDirectory
 		File.WriteAllText(Path.Combine(Dossier, "AnniMemo.ini"), "DossDat=" & vbLf & "Démarrage=" & Demarrage & vbLf)
-		File.WriteAllText(Path.Combine(Dossier, "AnniMemo.dat"), Dat, Text.Encoding.UTF8)
+		File.WriteAllText(Path.Combine(Dossier, "AnniMemo.dat"), Dat, New Text.UTF8Encoding(False))
 		Minuteur.Start()
 		Fen = New FenPrincipal
 		Fen.Show()
@@ -72,13 +72,13 @@ Public Class FenPrincipalTests
 
 	<Fact>
 	Public Sub Demarrage_ChargeLesLignesDansLOrdreDesProchainsAnniversaires()
-		Ouvre(Jour(Hier) & ";1990;Hugo" & vbCrLf & Jour(Demain) & ";;Denis" & vbCrLf & Jour(Today) & ";2000;Théo" & vbCrLf)
+		Ouvre(Jour(Hier) & ";1990;Hugo; Léa" & vbCrLf & Jour(Demain) & ";;Anne+Denis" & vbCrLf & Jour(Today) & ";2000;Théo" & vbCrLf)
 
 		Assert.Equal(TxtMsg("Titre") & " - " & Today.ToLongDateString, Fen.Text)
 		Assert.Equal("janvier", Fen.LstMois.Items(0))
 		Assert.Equal(TxtMsg("Ajouter"), Fen.BtnAjt.Text)
 		Assert.Equal(TxtMsg("Nom"), Fen.LstAnni.Columns(4).Text)
-		Assert.Equal({"Théo", "Denis", "Hugo"}, Colonne(4))
+		Assert.Equal({"Théo", "Anne+Denis", "Hugo; Léa"}, Colonne(4))
 		Assert.Equal({EnMots(Today), EnMots(Demain), EnMots(Hier)}, Colonne(1))
 		Assert.Equal({"2000", "", "1990"}, Colonne(3))
 		Assert.Equal({CStr(Today.Year - 2000), "", CStr(AnneeProchaine(Hier) - 1990)}, Colonne(5))
@@ -172,6 +172,10 @@ Public Class FenPrincipalTests
 		Assert.Equal({"10", "9", ""}, Colonne(5))
 		Declenche(Fen.LstAnni, "OnColumnClick", New ColumnClickEventArgs(5))
 		Assert.Equal({"", "9", "10"}, Colonne(5))
+
+		' A row just added has no columns yet: it sorts on the same side whichever way it is compared.
+		Dim Comparateur As New ListViewItemComparer(6, SortOrder.Ascending)
+		Assert.Equal(-Comparateur.Compare(New ListViewItem(""), Fen.LstAnni.Items(0)), Comparateur.Compare(Fen.LstAnni.Items(0), New ListViewItem("")))
 	End Sub
 
 	<Fact>
@@ -203,11 +207,13 @@ Public Class FenPrincipalTests
 			Assert.Equal({True}, Coches)
 
 			Decoche = True
+			Saisit("Zoé", Demain, "")
+			Fen.BtnAjt.PerformClick()
 			Fen.BtnVersion.PerformClick()
 			Assert.Equal({True, True}, Coches)
 			Assert.Equal("", LitInit("Démarrage"))
 			Assert.DoesNotContain("VersionDem", File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AnniMemo.ini")))
-			Assert.Equal({"Théo"}, Colonne(4))
+			Assert.Equal({"Théo", "Zoé"}, Colonne(4))
 		Finally
 			Fermeur.Stop()
 		End Try
