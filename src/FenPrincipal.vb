@@ -139,7 +139,7 @@ Friend Class FenPrincipal
 	Private Sub BtnSup_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtnSup.Click
 
 		If LstAnni.FocusedItem Is Nothing Then Exit Sub
-		LstAnni.Items.RemoveAt((LstAnni.FocusedItem.Index))
+		LstAnni.Items.RemoveAt(LstAnni.FocusedItem.Index)
 	End Sub
 
 	Private Sub BtnVersion_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtnVersion.Click
@@ -205,7 +205,7 @@ Friend Class FenPrincipal
 		LstMois.Items.Clear()
 
 		For I = 1 To 12
-			LstMois.Items.Add((TabMois(I)))
+			LstMois.Items.Add(TabMois(I))
 		Next I
 
 		Text = TxtMsg("Titre") & " - " & Today.ToLongDateString
