@@ -151,7 +151,7 @@ Friend Class FenPrincipal
 
 		' The list is written first, as at quit, so that Initialisations() reloads it with its changes.
 		For I = 0 To LstAnni.Items.Count - 1
-			TxtDat = TxtDat & LstAnni.Items(I).SubItems(0).Text & ";" & LstAnni.Items(I).SubItems(3).Text & ";" & LstAnni.Items(I).SubItems(4).Text & vbCrLf
+			TxtDat = TxtDat & LstAnni.Items(I).SubItems(0).Text & Sep & LstAnni.Items(I).SubItems(3).Text & Sep & LstAnni.Items(I).SubItems(4).Text & vbCrLf
 		Next
 		My.Computer.FileSystem.WriteAllText(LitInit("DossDat") & My.Application.Info.AssemblyName & ".dat", TxtDat, False)
 
@@ -167,7 +167,7 @@ Friend Class FenPrincipal
 		Dim TxtDat As String = ""
 		Dim I As Integer
 		For I = 0 To LstAnni.Items.Count - 1
-			TxtDat = TxtDat & LstAnni.Items(I).SubItems(0).Text & ";" & LstAnni.Items(I).SubItems(3).Text & ";" & LstAnni.Items(I).SubItems(4).Text & vbCrLf
+			TxtDat = TxtDat & LstAnni.Items(I).SubItems(0).Text & Sep & LstAnni.Items(I).SubItems(3).Text & Sep & LstAnni.Items(I).SubItems(4).Text & vbCrLf
 		Next
 
 		My.Computer.FileSystem.WriteAllText(LitInit("DossDat") & My.Application.Info.AssemblyName & ".dat", TxtDat, False)
