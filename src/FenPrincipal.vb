@@ -178,7 +178,7 @@ Friend Class FenPrincipal
 
 	End Sub
 
-	Private Sub FenAnniMemo_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+	Private Sub FenPrincipal_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
 		InitialisationsDebutApplication()
 		Initialisations()
