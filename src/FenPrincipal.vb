@@ -68,10 +68,10 @@ Friend Class FenPrincipal
 	''' then 03/02 gives 0203, which is lower than 0615, so the following year is used. A date equal
 	''' to today keeps the current year.
 	''' </summary>
-	Function DateComplete(ByRef Ligne As String) As String
+	Function DateComplete(ByRef DateAbregee As String) As String
 
 		Dim ARetourner As String
-		ARetourner = Mid(Ligne, 4, 2) & Mid(Ligne, 1, 2)
+		ARetourner = Mid(DateAbregee, 4, 2) & Mid(DateAbregee, 1, 2)
 
 		If ARetourner < Format(Today, "MMdd") Then
 			ARetourner = Trim(Str(Year(Today) + 1)) & ARetourner
