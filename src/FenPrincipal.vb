@@ -103,7 +103,6 @@ Friend Class FenPrincipal
 	Private Sub BtnMod_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtnMod.Click
 
 		Dim Position As Integer
-		Dim I As System.Windows.Forms.ListViewItem
 
 		If NomRech.Text = "" Or LstJours.Text = "" Or LstMois.Text = "" Then Exit Sub
 		If LstAnni.FocusedItem Is Nothing Then Exit Sub
@@ -115,8 +114,7 @@ Friend Class FenPrincipal
 			NomRech.Focus()
 		Else
 
-			I = LstAnni.FocusedItem
-			With I
+			With LstAnni.FocusedItem
 
 				.SubItems.Insert(0, New System.Windows.Forms.ListViewItem.ListViewSubItem(Nothing, LstJours.Text & "/" & Format(LstMois.SelectedIndex + 1, "00")))
 				.SubItems.Insert(1, New System.Windows.Forms.ListViewItem.ListViewSubItem(Nothing, LstJours.Text & " " & LstMois.Text))
